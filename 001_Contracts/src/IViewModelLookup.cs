@@ -1,0 +1,10 @@
+namespace Contracts
+{
+    public interface IViewModelLookup
+    {
+        /// <summary>
+        /// Maps an item id to its display text.
+        /// </summary>
+        string Lookup(int id);
+    }
+}

@@ -1,0 +1,25 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class EditView
+    Inherits System.Windows.Controls.UserControl
+
+    '''<summary>
+    '''LayoutRoot 控件。
+    '''</summary>
+    '''<remarks>
+    '''自动生成的字段。
+    '''修改字段的声明由设计器移到代码隐藏文件。
+    '''</remarks>
+    Friend WithEvents LayoutRoot As Global.System.Windows.Controls.Grid
+
+    '''<summary>
+    '''DataForm 控件。
+    '''</summary>
+    '''<remarks>
+    '''自动生成的字段。
+    '''修改字段的声明由设计器移到代码隐藏文件。
+    '''</remarks>
+    Friend WithEvents DataForm As Global.System.Windows.Controls.DataForm
+End Class

@@ -1,0 +1,28 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Windows
+Imports System.Windows.Controls
+Imports System.Windows.Media.Animation
+
+Partial Public Class GeneralForm
+    Inherits System.Windows.Controls.Page
+
+    '''<summary>
+    '''LayoutRoot 控件。
+    '''</summary>
+    '''<remarks>
+    '''自动生成的字段。
+    '''修改字段的声明由设计器移到代码隐藏文件。
+    '''</remarks>
+    Friend WithEvents LayoutRoot As Global.System.Windows.Controls.Grid
+
+    '''<summary>
+    '''dataContentBorder 控件。
+    '''</summary>
+    '''<remarks>
+    '''自动生成的字段。
+    '''修改字段的声明由设计器移到代码隐藏文件。
+    '''</remarks>
+    Friend WithEvents dataContentBorder As Global.System.Windows.Controls.Border
+End Class
