@@ -9,6 +9,6 @@ namespace Contracts
         [System.Runtime.CompilerServices.IndexerName("IsSearchProperty")]
         bool this[string propertyName] { get; }
 
-        bool get_CanReadProperty(string propertyName);
+        bool CanReadProperty(string propertyName);
     }
 }

@@ -9,7 +9,7 @@ Public Class CustomerService
     Implements IBizService(Of BusinessContracts.ICustomer)
 
     <Import()> _
-    Public _creator As System.ComponentModel.Composition.PartCreator(Of ICustomerStandard)
+    Public _creator As System.ComponentModel.Composition.ExportFactory(Of ICustomerStandard)
 
     ''' <summary>
     ''' Matching is exact and case-sensitive; an unlisted name, or Nothing, is reported as not
@@ -46,8 +46,7 @@ Public Class CustomerService
         Return retval
     End Function
 
-    Public ReadOnly Property CanRead(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.ICustomer).CanRead
-        Get
+    Public Function CanReadProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.ICustomer).CanReadProperty
             'unncessary restricton
             If propertyName = "MoreInfo" Then
                 Return False
@@ -60,11 +59,10 @@ Public Class CustomerService
 
             ' Only the names checked above are hidden; any other name, known or not, is readable.
             Return True
-        End Get
-    End Property
+    End Function
 
     Public Function CreateNew() As BusinessContracts.ICustomer Implements Contracts.IBizService(Of BusinessContracts.ICustomer).CreateNew
-        Dim item As ICustomerStandard = _creator.CreatePart().ExportedValue
+        Dim item As ICustomerStandard = _creator.CreateExport().Value
         Return item
     End Function
 End Class

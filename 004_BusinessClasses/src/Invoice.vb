@@ -36,7 +36,7 @@ Public Class Invoice
     ''' <summary>
     ''' Returns the live list rather than a copy; callers add lines straight into this invoice.
     ''' </summary>
-    Public ReadOnly Property LineItems() As System.Collections.Generic.IList(Of BusinessContracts.IInvoiceLineItem) Implements BusinessContracts.IInvoice.LineItems
+    Public ReadOnly Property LineItems() As System.Collections.Generic.IList(Of BusinessContracts.IInvoiceLineItem) Implements BusinessContracts.IInvoiceStandard.LineItems
         Get
             Return _lineItems
         End Get

@@ -14,7 +14,7 @@ Public Class InvoiceLineItemService
     Private _searchProperties As String() = {"ProductName"}
 
     <Import()> _
-    Public _creator As System.ComponentModel.Composition.PartCreator(Of IInvoiceLineItemStandard)
+    Public _creator As System.ComponentModel.Composition.ExportFactory(Of IInvoiceLineItemStandard)
 
     Public ReadOnly Property IsSearchProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).IsSearchProperty
         Get
@@ -28,8 +28,7 @@ Public Class InvoiceLineItemService
         Throw New NotImplementedException
     End Function
 
-    Public ReadOnly Property CanRead(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).CanRead
-        Get
+    Public Function CanReadProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).CanReadProperty
 
             ' Only InstanceState is hidden here; every other name, including unknown ones, is
             ' readable.
@@ -38,12 +37,11 @@ Public Class InvoiceLineItemService
             End If
 
             Return True
-        End Get
-    End Property
+    End Function
 
     Public Function CreateNew() As BusinessContracts.IInvoiceLineItem Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).CreateNew
         ' Each call makes a new part, because InvoiceLineItem is exported NonShared.
-        Dim item As IInvoiceLineItemStandard = _creator.CreatePart().ExportedValue
+        Dim item As IInvoiceLineItemStandard = _creator.CreateExport().Value
         Return item
     End Function
 End Class

@@ -9,7 +9,7 @@ Public Class InvoiceService
     Implements IBizService(Of BusinessContracts.IInvoice)
 
     <Import()> _
-    Public _creator As System.ComponentModel.Composition.PartCreator(Of IInvoiceStandard)
+    Public _creator As System.ComponentModel.Composition.ExportFactory(Of IInvoiceStandard)
 
     ''' <summary>
     ''' Exact, case-sensitive match; an unlisted name or Nothing gives False.
@@ -72,8 +72,7 @@ Public Class InvoiceService
 
     End Function
 
-    Public ReadOnly Property CanRead(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoice).CanRead
-        Get
+    Public Function CanReadProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoice).CanReadProperty
 
             'unncessary restricton
             If propertyName = "MoreInfo" Then
@@ -87,12 +86,11 @@ Public Class InvoiceService
 
             ' Only MoreInfo and InstanceState are hidden; any other name is readable.
             Return True
-        End Get
-    End Property
+    End Function
 
     Public Function CreateNew() As BusinessContracts.IInvoice Implements Contracts.IBizService(Of BusinessContracts.IInvoice).CreateNew
         ' Returns a new invoice on every call because Invoice is exported NonShared.
-        Dim item As IInvoiceStandard = _creator.CreatePart().ExportedValue
+        Dim item As IInvoiceStandard = _creator.CreateExport().Value
         Return item
     End Function
 End Class

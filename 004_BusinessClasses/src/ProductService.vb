@@ -9,7 +9,7 @@ Public Class ProductService
     Implements IBizService(Of BusinessContracts.IProduct)
 
     <Import()> _
-    Public _creator As System.ComponentModel.Composition.PartCreator(Of BusinessContracts.IProductStandard)
+    Public _creator As System.ComponentModel.Composition.ExportFactory(Of BusinessContracts.IProductStandard)
 
     ''' <summary>
     ''' Exact, case-sensitive match through the default string comparer; Nothing or an unlisted name
@@ -82,8 +82,7 @@ Public Class ProductService
 
     End Function
 
-    Public ReadOnly Property CanRead(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IProduct).CanRead
-        Get
+    Public Function CanReadProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IProduct).CanReadProperty
 
             'unncessary restricton
             If propertyName = "MoreInfo" Then
@@ -97,12 +96,11 @@ Public Class ProductService
 
 
             Return True
-        End Get
-    End Property
+    End Function
 
     Public Function CreateNew() As BusinessContracts.IProduct Implements Contracts.IBizService(Of BusinessContracts.IProduct).CreateNew
         ' A new part per call, because Product is exported NonShared.
-        Dim item As IProductStandard = _creator.CreatePart().ExportedValue
+        Dim item As IProductStandard = _creator.CreateExport().Value
         Return item
     End Function
 End Class

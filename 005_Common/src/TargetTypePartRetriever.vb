@@ -33,7 +33,7 @@ Public Class TargetTypePartRetriever : Inherits PartRetriever : Implements ITarg
     Return GetItem(Of T)(targetTypeName, False)
   End Function
 
-  Public Overloads Function GetItem(Of T)(ByVal targetTypeName As String, ByVal useDefault As Boolean) As T
+  Public Overloads Function GetItem(Of T)(ByVal targetTypeName As String, ByVal useDefault As Boolean) As T Implements ITargetTypePartRetriever.GetItem
     ' GetTypeFromName throws for an unknown name, so such a name never reaches the default
     ' fallback.
     Dim foundType As Type = _typeRetriever.GetTypeFromName(targetTypeName)

@@ -30,7 +30,7 @@ Public MustInherit Class ViewModelBase(Of T As ICoreBiz, TModelContract As T)
   ''' <summary>
   ''' Gets a fresh model from the service, which needs _retriever already imported.
   ''' </summary>
-  Friend Sub Initialize()
+  Friend Sub Initialize() Implements IViewModel.Initialize
     Me._model = Service.CreateNew
   End Sub
 
@@ -61,10 +61,10 @@ Public MustInherit Class ViewModelBase(Of T As ICoreBiz, TModelContract As T)
 
 #Region "Methods"
   ''' <summary>
-  ''' Only flags the model. Removing it is left to whatever later handles MarkedForDeletion.
+  ''' Only flags the model. Removing it is left to whatever later handles Deleted.
   ''' </summary>
   Public Sub Delete() Implements IViewModel(Of T).Delete
-    Me._model.InstanceState = InstanceState.MarkedForDeletion
+    Me._model.InstanceState = InstanceState.Deleted
   End Sub
 
   Public ReadOnly Property InstanceState As InstanceState Implements IViewModel(Of T).InstanceState

@@ -13,10 +13,10 @@ Public Class ViewModelManyBase(Of T, TViewModel As IViewModel(Of T))
   Public _service As IBizService(Of T)
 
   ''' <summary>
-  ''' Each CreatePart yields a new part, so every business item gets its own view model.
+  ''' Each CreateExport yields a new part, so every business item gets its own view model.
   ''' </summary>
   <Import()>
-  Public _vmCreator As PartCreator(Of TViewModel)
+  Public _vmCreator As ExportFactory(Of TViewModel)
 
 #End Region
 
@@ -33,8 +33,19 @@ Public Class ViewModelManyBase(Of T, TViewModel As IViewModel(Of T))
   ''' Wraps the item in a new view model but, unlike AddInternal, does not add it to the collection.
   ''' </summary>
   Public Function CreateNew(ByVal item As T) As TViewModel Implements Contracts.IViewModelMany(Of T, TViewModel).CreateNew
-    Dim jResult = Me._vmCreator.CreatePart.ExportedValue
+    Dim jResult = Me._vmCreator.CreateExport().Value
     jResult.Initialize(item)
+
+    Return jResult
+  End Function
+
+  ''' <summary>
+  ''' A new view model around a new model from the service, added to the list.
+  ''' </summary>
+  Public Function CreateNew() As IViewModel Implements Contracts.IViewModelMany.CreateNew
+    Dim jResult = Me._vmCreator.CreateExport().Value
+    jResult.Initialize()
+    Me.Add(jResult)
 
     Return jResult
   End Function
@@ -56,8 +67,8 @@ Public Class ViewModelManyBase(Of T, TViewModel As IViewModel(Of T))
   End Sub
 
   Private Sub AddInternal(ByVal item As T)
-    Dim jCreator = Me._vmCreator.CreatePart
-    Dim jItem = jCreator.ExportedValue
+    Dim jCreator = Me._vmCreator.CreateExport()
+    Dim jItem = jCreator.Value
     jItem.Initialize(item)
     Me.Add(jItem)
   End Sub

@@ -1,0 +1,9 @@
+namespace Contracts
+{
+    /// <summary>
+    /// A business class; its InstanceState is the one ICoreBiz declares.
+    /// </summary>
+    public interface IBizClass : ICoreBiz
+    {
+    }
+}

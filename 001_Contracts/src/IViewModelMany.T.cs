@@ -1,0 +1,9 @@
+namespace Contracts
+{
+    /// <summary>
+    /// IViewModelMany over the business type T.
+    /// </summary>
+    public interface IViewModelMany<T> : IViewModelMany
+    {
+    }
+}
