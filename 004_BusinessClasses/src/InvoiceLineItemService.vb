@@ -25,7 +25,12 @@ Public Class InvoiceLineItemService
     End Property
 
     Public Function RetrieveList(filter As Contracts.IFilter) As System.Collections.Generic.IList(Of BusinessContracts.IInvoiceLineItem) Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).RetrieveList
-        Throw New NotImplementedException
+        ' The lines of the invoices that InvoiceService lists; the filter is ignored.
+        Dim retval As New List(Of BusinessContracts.IInvoiceLineItem)
+        For Each invoice As IInvoiceStandard In New InvoiceService().RetrieveList(filter)
+            retval.AddRange(invoice.LineItems)
+        Next
+        Return retval
     End Function
 
     Public Function CanReadProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).CanReadProperty

@@ -14,7 +14,7 @@ Public Class InvoiceService
     ''' <summary>
     ''' Exact, case-sensitive match; an unlisted name or Nothing gives False.
     ''' </summary>
-    Private _searchProperties As String() = {"InvoiceNumer", "InvoiceDate"}
+    Private _searchProperties As String() = {"InvoiceNumber", "InvoiceDate"}
 
     Public ReadOnly Property IsSearchProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.IInvoice).IsSearchProperty
         Get

@@ -32,6 +32,7 @@ Public MustInherit Class ViewModelBase(Of T As ICoreBiz, TModelContract As T)
   ''' </summary>
   Friend Sub Initialize() Implements IViewModel.Initialize
     Me._model = Service.CreateNew
+    Me._model.InstanceState = InstanceState.Created
   End Sub
 
   <Import()>
@@ -87,11 +88,19 @@ Public MustInherit Class ViewModelBase(Of T As ICoreBiz, TModelContract As T)
   End Property
 
   Public Sub Update() Implements IViewModel(Of T).Update
-
+    Me._model.InstanceState = Me._model.InstanceState Or InstanceState.Modified
   End Sub
 
+  ''' <summary>
+  ''' Finds the item by the id property named after the business type, e.g. ICustomer.CustomerId;
+  ''' an unknown id returns Nothing and leaves the wrapped model as it was.
+  ''' </summary>
   Public Function Retrieve(ByVal id As Integer) As T Implements IViewModel(Of T).Retrieve
-    Dim item As T
+    Dim idProperty = GetType(T).GetProperty(GetType(T).Name.Substring(1) & "Id")
+    Dim item As T = Service.RetrieveList(Nothing).FirstOrDefault(Function(i) idProperty.GetValue(i) = id)
+    If item IsNot Nothing Then
+      Initialize(item)
+    End If
     Return item
   End Function
 #End Region
