@@ -52,4 +52,23 @@ Partial Public Class About
     '''修改字段的声明由设计器移到代码隐藏文件。
     '''</remarks>
     Friend WithEvents ContentText As Global.System.Windows.Controls.TextBlock
+
+    Private _contentLoaded As Boolean
+
+    '''<summary>
+    '''InitializeComponent
+    '''</summary>
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Sub InitializeComponent()
+        If _contentLoaded Then
+            Return
+        End If
+        _contentLoaded = true
+        System.Windows.Application.LoadComponent(Me, New System.Uri("/TestApplication;component/Views/About.xaml", System.UriKind.Relative))
+        Me.LayoutRoot = CType(Me.FindName("LayoutRoot"),Global.System.Windows.Controls.Grid)
+        Me.PageScrollViewer = CType(Me.FindName("PageScrollViewer"),Global.System.Windows.Controls.ScrollViewer)
+        Me.ContentStackPanel = CType(Me.FindName("ContentStackPanel"),Global.System.Windows.Controls.StackPanel)
+        Me.HeaderText = CType(Me.FindName("HeaderText"),Global.System.Windows.Controls.TextBlock)
+        Me.ContentText = CType(Me.FindName("ContentText"),Global.System.Windows.Controls.TextBlock)
+    End Sub
 End Class

@@ -14,7 +14,7 @@ Partial Public Class EditView
     Public _retriever As ITargetTypePartRetriever
 
     <Import()> _
-    Public _childGridCreator As PartCreator(Of IChildDataGrid)
+    Public _childGridCreator As ExportFactory(Of IChildDataGrid)
 
     Private _viewModelMany As IViewModelMany
     Private _targetType As System.Type
@@ -50,8 +50,8 @@ Partial Public Class EditView
 
         ' Strings are enumerable but still get a plain field; other collections get a nested grid.
         If Common.Utilities.IsEnumerableNotString(e.PropertyType) Then
-            ' CreatePart gives each collection field its own grid.
-            Dim child As IChildDataGrid = _childGridCreator.CreatePart.ExportedValue
+            ' CreateExport gives each collection field its own grid.
+            Dim child As IChildDataGrid = _childGridCreator.CreateExport().Value
             Dim childUC As UserControl = CType(child, UserControl)
 
             child.Initialize(e.PropertyName, e.PropertyType, _targetType)

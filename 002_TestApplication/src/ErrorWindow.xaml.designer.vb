@@ -63,4 +63,24 @@ Partial Public Class ErrorWindow
     '''修改字段的声明由设计器移到代码隐藏文件。
     '''</remarks>
     Friend WithEvents OKButton As Global.System.Windows.Controls.Button
+
+    Private _contentLoaded As Boolean
+
+    '''<summary>
+    '''InitializeComponent
+    '''</summary>
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Sub InitializeComponent()
+        If _contentLoaded Then
+            Return
+        End If
+        _contentLoaded = true
+        System.Windows.Application.LoadComponent(Me, New System.Uri("/TestApplication;component/Views/ErrorWindow.xaml", System.UriKind.Relative))
+        Me.LayoutRoot = CType(Me.FindName("LayoutRoot"),Global.System.Windows.Controls.Grid)
+        Me.IntroductoryText = CType(Me.FindName("IntroductoryText"),Global.System.Windows.Controls.TextBlock)
+        Me.ContentStackPanel = CType(Me.FindName("ContentStackPanel"),Global.System.Windows.Controls.StackPanel)
+        Me.LabelText = CType(Me.FindName("LabelText"),Global.System.Windows.Controls.TextBlock)
+        Me.ErrorTextBox = CType(Me.FindName("ErrorTextBox"),Global.System.Windows.Controls.TextBox)
+        Me.OKButton = CType(Me.FindName("OKButton"),Global.System.Windows.Controls.Button)
+    End Sub
 End Class

@@ -25,4 +25,20 @@ Partial Public Class GeneralForm
     '''修改字段的声明由设计器移到代码隐藏文件。
     '''</remarks>
     Friend WithEvents dataContentBorder As Global.System.Windows.Controls.Border
+
+    Private _contentLoaded As Boolean
+
+    '''<summary>
+    '''InitializeComponent
+    '''</summary>
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Sub InitializeComponent()
+        If _contentLoaded Then
+            Return
+        End If
+        _contentLoaded = true
+        System.Windows.Application.LoadComponent(Me, New System.Uri("/TestApplication;component/Views/GeneralForm.xaml", System.UriKind.Relative))
+        Me.LayoutRoot = CType(Me.FindName("LayoutRoot"),Global.System.Windows.Controls.Grid)
+        Me.dataContentBorder = CType(Me.FindName("dataContentBorder"),Global.System.Windows.Controls.Border)
+    End Sub
 End Class

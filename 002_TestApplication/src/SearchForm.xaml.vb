@@ -16,7 +16,7 @@ Partial Public Class SearchForm
         InitializeComponent()
     End Sub
 
-    Public Sub Show(ByVal targetTypeName As String)
+    Public Overloads Sub Show(ByVal targetTypeName As String) Implements ISearchForm.Show
         ' This needs MEF to have filled _retriever, and must run before DataContext is set so
         ' field generation can use it.
         _viewModelMany = _retriever.GetItem(Of IViewModelMany)(targetTypeName)

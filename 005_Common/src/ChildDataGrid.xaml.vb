@@ -10,6 +10,10 @@ Partial Public Class ChildDataGrid : Inherits UserControl : Implements IChildDat
   <Import()>
   Public _retriever As ITargetTypePartRetriever
 
+  Public Sub New()
+    InitializeComponent()
+  End Sub
+
   ''' <summary>
   ''' Binds ItemsSource two-way to the named property of the DataContext. Call this before the grid
   ''' loads, because the columns are built on Loaded from PropertyType.
@@ -83,11 +87,13 @@ Partial Public Class ChildDataGrid : Inherits UserControl : Implements IChildDat
   End Sub
 
   ''' <summary>
-  ''' Columns come from the view model type registered for the collection's first generic argument,
-  ''' not from that argument itself.
+  ''' Columns come from the view model type registered for the business type T of the
+  ''' IViewModelMany(Of T) that the property type implements, not from T itself.
   ''' </summary>
   Private Function GetInnerType() As Type
-    Dim t As Type = PropertyType.GetGenericArguments()(0)
+    Dim t As Type = (From i In PropertyType.GetInterfaces()
+                     Where i.IsGenericType AndAlso i.GetGenericTypeDefinition() Is GetType(IViewModelMany(Of ))
+                     Select i.GetGenericArguments()(0)).FirstOrDefault()
     If t IsNot Nothing Then
       Dim model As IViewModel = _retriever.GetItem(Of IViewModel)(t)
       Return model.GetType
