@@ -18,7 +18,8 @@ Public Class ServiceTests
     Assert.NotSame(created, svc.CreateNew())
     Assert.True(svc.CanReadProperty("CustomerName"))
     Assert.False(svc.CanReadProperty("InstanceState"))
-    Assert.False(svc.IsSearchProperty("CustomerName"))
+    Assert.True(svc.IsSearchProperty("CustomerName"))
+    Assert.False(svc.IsSearchProperty("InvoiceDate"))
   End Sub
 
   <Fact>

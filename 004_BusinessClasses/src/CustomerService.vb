@@ -15,7 +15,7 @@ Public Class CustomerService
     ''' Matching is exact and case-sensitive; an unlisted name, or Nothing, is reported as not
     ''' searchable.
     ''' </summary>
-    Private _searchProperties As String() = {"InvoiceNumer", "InvoiceDate"}
+    Private _searchProperties As String() = {"CustomerName"}
 
 
     Public ReadOnly Property IsSearchProperty(propertyName As String) As Boolean Implements Contracts.IBizService(Of BusinessContracts.ICustomer).IsSearchProperty
