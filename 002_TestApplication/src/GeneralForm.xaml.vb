@@ -65,8 +65,11 @@ Partial Public Class GeneralForm
 
             ' Each confirmed search replaces the previous edit view.
             dataContentBorder.Child = editChild
-        Else
+        ElseIf Me.NavigationService.CanGoBack Then
             Me.NavigationService.GoBack()
+        Else
+            ' Opened first in the history: there is nothing to go back to, so go home.
+            Me.NavigationService.Navigate(New Uri("/Home", UriKind.Relative))
         End If
     End Sub
 End Class
