@@ -18,10 +18,10 @@ Partial Public Class ChildDataGrid : Inherits UserControl : Implements IChildDat
   ''' Binds ItemsSource two-way to the named property of the DataContext. Call this before the grid
   ''' loads, because the columns are built on Loaded from PropertyType.
   ''' </summary>
-  Public Sub Initialize(ByVal propertyName As String, ByVal propertyType As Type, ByVal parenttype As Type) Implements IChildDataGrid.Initialize
+  Public Sub Initialize(ByVal propertyName As String, ByVal propertyType As Type, ByVal parentType As Type) Implements IChildDataGrid.Initialize
     _propertyName = propertyName
     _propertyType = propertyType
-    _parentType = parenttype
+    _parentType = parentType
     Dim b As New Binding(_propertyName)
     b.Mode = BindingMode.TwoWay
 

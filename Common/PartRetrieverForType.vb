@@ -21,23 +21,23 @@ Public Class PartRetrieverForType(Of T, TComposition)
   ''' values shown as &lt;null&gt;.
   ''' </summary>
   Private Function Report() As String
-    Dim jResult As New StringBuilder
-    jResult.AppendLine(GetType(TComposition).Name)
+    Dim result As New StringBuilder
+    result.AppendLine(GetType(TComposition).Name)
     For Each lazyItem In _setTest
-      jResult.Append(lazyItem.Value.GetType().Name & " : ")
+      result.Append(lazyItem.Value.GetType().Name & " : ")
       For Each item In lazyItem.Metadata
 
-        jResult.Append(item.Key & "(")
+        result.Append(item.Key & "(")
         If item.Value Is Nothing Then
-          jResult.Append("<null>) : ")
+          result.Append("<null>) : ")
         Else
-          jResult.Append(item.Value.ToString & ") : ")
+          result.Append(item.Value.ToString & ") : ")
         End If
       Next
-      jResult.AppendLine("")
+      result.AppendLine("")
     Next
 
-    Return jResult.ToString
+    Return result.ToString
   End Function
 
   ''' <summary>
@@ -45,14 +45,14 @@ Public Class PartRetrieverForType(Of T, TComposition)
   ''' default of T is returned.
   ''' </summary>
   Public Function GetItem(ByVal predicate As Func(Of TComposition, Boolean)) As T
-    Dim jMatches = (From i In _set
+    Dim matches = (From i In _set
                     Where predicate(i.Metadata)
                     Select i)
 
-    If jMatches.Count = 0 Then
+    If matches.Count = 0 Then
       Return Nothing
     Else
-      Return jMatches.First.Value
+      Return matches.First.Value
     End If
   End Function
 #End Region

@@ -33,21 +33,21 @@ Public Class ViewModelManyBase(Of T, TViewModel As IViewModel(Of T))
   ''' Wraps the item in a new view model but, unlike AddInternal, does not add it to the collection.
   ''' </summary>
   Public Function CreateNew(ByVal item As T) As TViewModel Implements Contracts.IViewModelMany(Of T, TViewModel).CreateNew
-    Dim jResult = Me._vmCreator.CreateExport().Value
-    jResult.Initialize(item)
+    Dim result = Me._vmCreator.CreateExport().Value
+    result.Initialize(item)
 
-    Return jResult
+    Return result
   End Function
 
   ''' <summary>
   ''' A new view model around a new model from the service, added to the list.
   ''' </summary>
   Public Function CreateNew() As IViewModel Implements Contracts.IViewModelMany.CreateNew
-    Dim jResult = Me._vmCreator.CreateExport().Value
-    jResult.Initialize()
-    Me.Add(jResult)
+    Dim result = Me._vmCreator.CreateExport().Value
+    result.Initialize()
+    Me.Add(result)
 
-    Return jResult
+    Return result
   End Function
 
   Public Function IsSearchProperty(ByVal propertyName As String) As Boolean Implements Contracts.IViewModelMany(Of T, TViewModel).IsSearchProperty
@@ -67,10 +67,9 @@ Public Class ViewModelManyBase(Of T, TViewModel As IViewModel(Of T))
   End Sub
 
   Private Sub AddInternal(ByVal item As T)
-    Dim jCreator = Me._vmCreator.CreateExport()
-    Dim jItem = jCreator.Value
-    jItem.Initialize(item)
-    Me.Add(jItem)
+    Dim viewModel = Me._vmCreator.CreateExport().Value
+    viewModel.Initialize(item)
+    Me.Add(viewModel)
   End Sub
 
 #End Region

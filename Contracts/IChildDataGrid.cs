@@ -13,6 +13,6 @@ namespace Contracts
         string PropertyName { get; }
         Type PropertyType { get; }
         Type ParentType { get; }
-        void Initialize(string propertyName, Type propertyType, Type parenttype);
+        void Initialize(string propertyName, Type propertyType, Type parentType);
     }
 }

@@ -10,6 +10,6 @@ namespace Contracts
         T GetItem<T>(Type targetType);
         T GetItem<T>(Type targetType, bool useDefault);
         T GetItem<T>(string targetTypeName);
-        T GetItem<T>(string targetTypeName, bool useDefualt);
+        T GetItem<T>(string targetTypeName, bool useDefault);
     }
 }
