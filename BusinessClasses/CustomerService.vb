@@ -62,7 +62,6 @@ Public Class CustomerService
     End Function
 
     Public Function CreateNew() As BusinessContracts.ICustomer Implements Contracts.IBizService(Of BusinessContracts.ICustomer).CreateNew
-        Dim item As ICustomerStandard = _creator.CreateExport().Value
-        Return item
+        Return _creator.CreateExport().Value
     End Function
 End Class

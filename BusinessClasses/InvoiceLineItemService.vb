@@ -46,7 +46,6 @@ Public Class InvoiceLineItemService
 
     Public Function CreateNew() As BusinessContracts.IInvoiceLineItem Implements Contracts.IBizService(Of BusinessContracts.IInvoiceLineItem).CreateNew
         ' Each call makes a new part, because InvoiceLineItem is exported NonShared.
-        Dim item As IInvoiceLineItemStandard = _creator.CreateExport().Value
-        Return item
+        Return _creator.CreateExport().Value
     End Function
 End Class

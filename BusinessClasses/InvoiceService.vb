@@ -90,7 +90,6 @@ Public Class InvoiceService
 
     Public Function CreateNew() As BusinessContracts.IInvoice Implements Contracts.IBizService(Of BusinessContracts.IInvoice).CreateNew
         ' Returns a new invoice on every call because Invoice is exported NonShared.
-        Dim item As IInvoiceStandard = _creator.CreateExport().Value
-        Return item
+        Return _creator.CreateExport().Value
     End Function
 End Class

@@ -100,7 +100,6 @@ Public Class ProductService
 
     Public Function CreateNew() As BusinessContracts.IProduct Implements Contracts.IBizService(Of BusinessContracts.IProduct).CreateNew
         ' A new part per call, because Product is exported NonShared.
-        Dim item As IProductStandard = _creator.CreateExport().Value
-        Return item
+        Return _creator.CreateExport().Value
     End Function
 End Class
