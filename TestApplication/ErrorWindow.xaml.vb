@@ -18,7 +18,7 @@ Partial Public Class ErrorWindow
     End Sub
 
     ''' <summary>
-    ''' The address is wrapped in double quotes, Chr(34).
+    ''' The address is wrapped in double quotes.
     ''' </summary>
     Public Sub New(ByVal uri As System.Uri)
 
@@ -26,7 +26,7 @@ Partial Public Class ErrorWindow
         Me.InitializeComponent()
 
         If uri IsNot Nothing Then
-            Me.ErrorTextBox.Text = "Page not found: " + Chr(34) + uri.ToString() + Chr(34)
+            Me.ErrorTextBox.Text = "Page not found: " + ControlChars.Quote + uri.ToString() + ControlChars.Quote
         End If
     End Sub
 
