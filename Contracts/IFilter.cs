@@ -6,9 +6,5 @@ namespace Contracts
     /// </summary>
     public class IFilter
     {
-        [System.Diagnostics.DebuggerNonUserCode]
-        public IFilter()
-        {
-        }
     }
 }
