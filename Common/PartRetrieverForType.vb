@@ -46,8 +46,8 @@ Public Class PartRetrieverForType(Of T, TComposition)
   ''' </summary>
   Public Function GetItem(ByVal predicate As Func(Of TComposition, Boolean)) As T
     Dim matches = (From i In _set
-                    Where predicate(i.Metadata)
-                    Select i)
+                   Where predicate(i.Metadata)
+                   Select i)
 
     If matches.Count = 0 Then
       Return Nothing
